@@ -1,0 +1,507 @@
+Imports System.IO
+''' <summary>
+''' Confirmation before a wipe. When autoConfirm is "Y" and DAT_Command is False, the form loads off
+''' screen and starts the wipe itself. Otherwise it waits for Wipe or Cancel.
+''' </summary>
+Public Class Form_Alert
+
+    '
+    ' 窗体加载事件信息
+    '
+    Private Sub Form_Alert_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+
+        ' Holds "s" when more than one entry is queued or the single entry is a folder, and stays
+        ' empty otherwise.
+        Dim S_PRG_PLURAL As String = ""
+
+        ' The form still loads and runs its Load handler, but it is placed beyond the top-left
+        ' corner of the screen so it is not seen. Auto-confirm applies only when DAT_Command is
+        ' False.
+        If (Module_MyFunctions.Config_Read("autoConfirm", "", False) = "Y") And DAT_Command = False Then
+            '
+            ' 隐藏窗体(移出屏幕)
+            '
+            Me.Location = New System.Drawing.Point(-Me.Width - 100, -Me.Height - 100)
+        End If
+        '
+        ' 修正标题栏
+        '
+        Me.Text = " " & PRG_Name
+        '
+        ' 置于最前面
+        '
+        Me.TopMost = True
+        '
+        ' 不在任务栏显示
+        '
+        Me.ShowInTaskbar = False
+        '
+        ' 如果擦除一个文件以上
+        '
+        If DAT_WipeFiles.Count > 1 Then
+            '
+            ' 设置文本-复数
+            '
+            S_PRG_PLURAL = "s"
+            '
+            ' 如果只有一个文件/路径时,确认目标是文件还是文件夹
+            '
+        Else
+            ' Item(0) throws when the list is empty. The exception is swallowed and the suffix
+            ' stays empty.
+            Try
+                If Directory.Exists(CStr(DAT_WipeFiles.Item(0))) Then
+                    '
+                    ' 设置文本-复数
+                    '
+                    S_PRG_PLURAL = "s"
+                End If
+            Catch ex As Exception
+            End Try
+        End If
+        '
+        ' 设置警报窗体文本
+        '
+        Me.Label_Text.Text = "警告! 即将擦除文件！" & S_PRG_PLURAL & "是否继续?"
+        '
+        ' 设置焦点到 "取消" 按钮
+        '
+        Me.Button_Cancel.Select()
+        ' Cancel takes the focus, so pressing Enter or Space declines the wipe rather than
+        ' starting it.
+        Me.Focus()
+        '
+        ' 强制窗体
+        '
+        Application.DoEvents()
+        '
+        ' 如果设置了 "自动确认" 选项
+        '
+        If (Module_MyFunctions.Config_Read("autoConfirm", "", False) = "Y") And DAT_Command = False Then
+            '
+            ' 引发 "Wipe" 按钮事件
+            '
+            Call Me.Button_Wipe_Click(Nothing, Nothing)
+        End If
+    End Sub
+
+    '
+    ' 单击 "Wipe" 按钮信息
+    '
+    Private Sub Button_Wipe_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Wipe.Click
+        ' Runs in three stages in a fixed order: count, overwrite, then remove names and folders.
+        ' Content is overwritten before names and folders go. Any exception lands in the Catch,
+        ' which resets DAT_WipeStarted so a later wipe can start.
+        Try
+            '
+            ' 隐藏告警窗体
+            '
+            Me.Hide()
+            '
+            ' 强制窗体
+            '
+            Application.DoEvents()
+            '
+            ' 创建一个Hashtable对象用于记录出错的文件
+            '
+            Dim ATRT_List As New Hashtable
+            '
+            ' 为路径/文件设置变量
+            '
+            Dim ATRT_File_Path As String = ""
+            ' Loop variable for the top-level entries in DAT_WipeFiles. ATRT_File_Path is used for
+            ' files found inside a folder.
+            Dim ATRT_File_Name As String = ""
+            '
+            ' 目录中的文件列表
+            '
+            Dim tmpFiles() As String
+            '
+            ' 设置错误记录和计数变量
+            '
+            Dim Erv_DelFiles_Exists As Boolean = False
+            ' Failed paths separated by CRLF, each listed once however many stages fail on it.
+            Dim Erv_DelFiles As String = ""
+            ' Counts files sent to WipeFile. It is the total shown in the removal stage and stays
+            ' 0 when DAT_WipePasses is 0.
+            Dim Erv_File_Count As Int64 = 0
+            ' Counts files handled in the removal stage. It runs against Erv_File_Count on the
+            ' progress bar.
+            Dim Erv_File_Current As Int64 = 0
+            ' Decides whether the progress form is shown and updated.
+            Dim sw_progress As Boolean
+
+            ' Hiding the progress is allowed only when DAT_Command is False. Command-line runs
+            ' always show it.
+            If (Module_MyFunctions.Config_Read("hideWipingTooltip", "", False) = "Y") And DAT_Command = False Then
+                '
+                ' 禁掉显示 "删除处理进度" 参数
+                '
+                sw_progress = False
+            Else
+                '
+                ' 显示 "删除处理进度" 窗体
+                '
+                sw_progress = True
+                ' Shown before counting starts, so the counting stage can already update it.
+                Form_Progress.Show()
+            End If
+            '
+            ' 设置鼠标指针为 "Wait" 状态
+            '
+            Form_Main.Cursor = Cursors.WaitCursor
+            '
+            ' 设置主窗体图标为 "Wiping" 图标
+            '
+            Form_Main.PictureBox_Trashcan.Image = Form_Main.PictureBox_Red.Image
+            ' The red tray icon marks a wipe in progress. It is set back to blue after the removal
+            ' stage.
+            Form_Main.NotifyIcon_Wiper.Icon = Form_Main.NotifyIcon_Red.Icon
+            '
+            ' 初始化状态变量
+            '
+            DAT_Wipe_TotFiles = 0
+            ' DAT_Wipe_CurFile advances once per file in the overwrite stage. DAT_Wipe_TotFiles is
+            ' filled only by the counting stage, so it stays 0 when progress is hidden.
+            DAT_Wipe_CurFile = 0
+            '
+            ' 如果显示进度，统计文件总数
+            '
+            If sw_progress = True Then
+                ' A folder adds every file in all its subfolders, and any other entry adds 1. For
+                ' example, a folder holding 3 files in subfolders plus one single file gives 4.
+                For Each ATRT_File_Name In DAT_WipeFiles
+                    '
+                    ' 如果程序被中止
+                    '
+                    If PRG_Exit = True Then
+                        '
+                        ' 以便中止操作
+                        '
+                        Return
+                    End If
+                    '
+                    ' 如果是目录
+                    '
+                    If Directory.Exists(ATRT_File_Name) = True Then
+                        '
+                        ' 检查其内容
+                        '
+                        tmpFiles = Directory.GetFiles(ATRT_File_Name, "*.*", System.IO.SearchOption.AllDirectories)
+                        '
+                        ' 累加目录中的文件数
+                        '
+                        DAT_Wipe_TotFiles += tmpFiles.Length
+                        '
+                        ' 如果单个文件
+                        '
+                    Else
+                        '
+                        ' 文件数加 1
+                        '
+                        DAT_Wipe_TotFiles += 1
+                    End If
+                    '
+                    ' 更新处理仪表
+                    '
+                    Form_Progress.Update_Progress_Bar("", "*", 0, 0)
+                Next ATRT_File_Name
+            End If
+            '
+            ' 如果需要覆写数据
+            '
+            If DAT_WipePasses > 0 Then
+                '
+                ' 覆写数据文件
+                '
+                For Each ATRT_File_Name In DAT_WipeFiles
+                    '
+                    ' 如果程序被中止
+                    '
+                    If PRG_Exit = True Then
+                        '
+                        ' 以便中止操作
+                        '
+                        Return
+                    End If
+                    '
+                    ' 如果是目录
+                    '
+                    If Directory.Exists(ATRT_File_Name) = True Then
+                        '
+                        ' 检查其内容
+                        '
+                        tmpFiles = Directory.GetFiles(ATRT_File_Name, "*.*", System.IO.SearchOption.AllDirectories)
+                        '
+                        ' 一个一个擦除文件
+                        '
+                        For Each ATRT_File_Path In tmpFiles
+                            '
+                            ' 如果程序被中止
+                            '
+                            If PRG_Exit = True Then
+                                '
+                                ' 以便中止操作
+                                '
+                                Return
+                            End If
+                            '
+                            ' 设置内部文件数
+                            '
+                            Erv_File_Count += 1
+                            '
+                            ' 累积值 DAT_Wipe_CurFile
+                            '
+                            DAT_Wipe_CurFile += 1
+                            '
+                            ' 安全删除文件
+                            '
+                            If WipeFile(ATRT_File_Path, CInt(DAT_WipePasses)) = False Then
+                                '
+                                ' 设置失败
+                                '
+                                Erv_DelFiles_Exists = True
+                                '
+                                ' 添加到错误文件列表
+                                '
+                                If ATRT_List.Contains(ATRT_File_Path) = False Then
+                                    ' Hashtable.Add throws on a duplicate key, so Contains is
+                                    ' checked first. This lets a path that fails both overwrite
+                                    ' and name removal appear only once.
+                                    ATRT_List.Add(ATRT_File_Path, ATRT_File_Path)
+                                    ' CRLF separates entries, so the balloon shows one path per
+                                    ' line.
+                                    Erv_DelFiles &= ATRT_File_Path & Chr(13) & Chr(10)
+                                End If
+                            End If
+                        Next ATRT_File_Path
+                        '
+                        ' 如果单个文件
+                        '
+                    Else
+                        '
+                        ' 设置内部文件数
+                        '
+                        Erv_File_Count += 1
+                        '
+                        ' 累积值 DAT_Wipe_CurFile
+                        '
+                        DAT_Wipe_CurFile += 1
+                        '
+                        ' 安全删除文件
+                        '
+                        If WipeFile(ATRT_File_Name, CInt(DAT_WipePasses)) = False Then
+                            '
+                            ' 设置失败
+                            '
+                            Erv_DelFiles_Exists = True
+                            '
+                            ' 添加到错误文件列表
+                            '
+                            If ATRT_List.Contains(ATRT_File_Name) = False Then
+                                ' Same duplicate check for a single-file entry.
+                                ATRT_List.Add(ATRT_File_Name, ATRT_File_Name)
+                                Erv_DelFiles &= ATRT_File_Name & Chr(13) & Chr(10)
+                            End If
+                        End If
+                    End If
+                Next ATRT_File_Name
+            End If
+            '
+            ' 移除目录和文件名
+            '
+            For Each ATRT_File_Name In DAT_WipeFiles
+                '
+                ' 如果程序被中止
+                '
+                If PRG_Exit = True Then
+                    '
+                    ' 以便中止操作
+                    '
+                    Return
+                End If
+                '
+                ' 如果是目录
+                '
+                If Directory.Exists(ATRT_File_Name) = True Then
+                    '
+                    ' 检查其内容
+                    '
+                    tmpFiles = Directory.GetFiles(ATRT_File_Name, "*.*", System.IO.SearchOption.AllDirectories)
+                    '
+                    ' 处理是一个一个的
+                    '
+                    For Each ATRT_File_Path In tmpFiles
+                        '
+                        ' 如果程序被中止
+                        '
+                        If PRG_Exit = True Then
+                            '
+                            ' 以便中止操作
+                            '
+                            Return
+                        End If
+                        '
+                        ' 设置当前文件数
+                        '
+                        Erv_File_Current += 1
+                        '
+                        ' 更新处理仪表
+                        '
+                        If sw_progress = True Then Form_Progress.Update_Progress_Bar("", "", Erv_File_Current, Erv_File_Count)
+                        '
+                        ' 删除文件名
+                        '
+                        If Wipe_FileName(ATRT_File_Path) = False Then
+                            '
+                            ' 设置失败
+                            '
+                            Erv_DelFiles_Exists = True
+                            '
+                            ' 添加到错误文件列表
+                            '
+                            If ATRT_List.Contains(ATRT_File_Path) = False Then
+                                ' The same path may already be listed from the overwrite stage.
+                                ATRT_List.Add(ATRT_File_Path, ATRT_File_Path)
+                                Erv_DelFiles &= ATRT_File_Path & Chr(13) & Chr(10)
+                            End If
+                        End If
+                    Next ATRT_File_Path
+                    '
+                    ' 删除目录
+                    '
+                    Try
+                        ' The recursive delete removes the folder tree and anything still inside
+                        ' it. On failure, the folder itself is listed.
+                        Directory.Delete(ATRT_File_Name, True)
+                    Catch ex As Exception
+                        '
+                        ' 设置失败
+                        '
+                        Erv_DelFiles_Exists = True
+                        '
+                        ' 添加到错误文件列表
+                        '
+                        If ATRT_List.Contains(ATRT_File_Name) = False Then
+                            ' The folder path is recorded, not the files inside it.
+                            ATRT_List.Add(ATRT_File_Name, ATRT_File_Name)
+                            Erv_DelFiles &= ATRT_File_Name & Chr(13) & Chr(10)
+                        End If
+                    End Try
+                Else
+                    '
+                    ' 设置当前文件数
+                    '
+                    Erv_File_Current += 1
+                    '
+                    ' 更新处理仪表
+                    '
+                    If sw_progress = True Then Form_Progress.Update_Progress_Bar("", "", Erv_File_Current, Erv_File_Count)
+                    '
+                    ' 删除文件名
+                    '
+                    If Wipe_FileName(ATRT_File_Name) = False Then
+                        '
+                        ' 设置失败
+                        '
+                        Erv_DelFiles_Exists = True
+                        '
+                        ' 添加到错误文件列表
+                        '
+                        If ATRT_List.Contains(ATRT_File_Name) = False Then
+                            ' A top-level file that failed overwriting is not listed a second
+                            ' time.
+                            ATRT_List.Add(ATRT_File_Name, ATRT_File_Name)
+                            Erv_DelFiles &= ATRT_File_Name & Chr(13) & Chr(10)
+                        End If
+                    End If
+                End If
+            Next ATRT_File_Name
+            '
+            ' 如果存在错误
+            '
+            Form_Main.PictureBox_Trashcan.Image = Form_Main.PictureBox_Red.Image
+            ' The tray icon returns to blue once every entry has been processed.
+            Form_Main.NotifyIcon_Wiper.Icon = Form_Main.NotifyIcon_Blu.Icon
+            ' DAT_WipeError keeps the failure list for later use. It is cleared when nothing
+            ' failed, so an earlier run's errors do not carry over.
+            If Erv_DelFiles_Exists = True Then
+                DAT_WipeError = Erv_DelFiles
+                '
+                ' 如果系统支持
+                '
+                Try
+                    '
+                    ' 显示气球提示
+                    '
+                    Form_Main.NotifyIcon_Wiper.BalloonTipIcon = ToolTipIcon.Error
+                    Form_Main.NotifyIcon_Wiper.BalloonTipTitle = "警告!"
+                    ' The message lists each failed path on its own line.
+                    Form_Main.NotifyIcon_Wiper.BalloonTipText = "擦除这些文件时出现了一些错误:" & Chr(13) & Chr(10) & Erv_DelFiles
+                    ' The timeout is in milliseconds, so 60000 is one minute.
+                    Form_Main.NotifyIcon_Wiper.ShowBalloonTip(60000)
+                Catch ex As Exception
+                End Try
+            Else
+                ' Cleared so that only this run's result is kept.
+                DAT_WipeError = ""
+            End If
+            '
+            ' 设置正常的光标
+            '
+            Form_Main.Cursor = Cursors.Default
+            '
+            ' 恢复图标
+            '
+            Form_Main.PictureBox_Trashcan.Image = Form_Main.PictureBox_Blu.Image
+            '
+            ' 处理完毕，关闭窗体
+            '
+            Me.Dispose()
+            ' After this only shared state and the progress form are touched.
+            Me.Close()
+            '
+            ' 强制窗体
+            '
+            Application.DoEvents()
+            '
+            ' 处理结束
+            '
+            DAT_WipeStarted = False
+            ' Closed only when this run showed it.
+            If sw_progress Then Form_Progress.Close_Form_Progress()
+        Catch ex As Exception
+            '
+            ' 处理结束
+            '
+            DAT_WipeStarted = False
+            ' sw_progress is declared inside the Try and cannot be seen here, so visibility
+            ' decides whether the form is closed.
+            If Form_Progress.Visible Then
+                Form_Progress.Close_Form_Progress()
+            End If
+        End Try
+    End Sub
+
+    '
+    ' 单击 "Cancel" 按钮信息
+    '
+    Private Sub Button_Cancel_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_Cancel.Click
+        '
+        ' 设置文件列表
+        '
+        DAT_WipeFiles = Nothing
+        '
+        ' 更新状态
+        '
+        ' 禁止运行多个处理
+        '
+        DAT_WipeStarted = False
+        '
+        ' 处理完毕，关闭窗体
+        '
+        Me.Dispose()
+        Me.Close()
+    End Sub
+
+End Class
