@@ -75,6 +75,7 @@ Partial Class Form_Alert
         Me.MaximizeBox = False
         Me.MinimizeBox = False
         Me.Name = "Form_Alert"
+        Me.ShowInTaskbar = False
         Me.StartPosition = System.Windows.Forms.FormStartPosition.CenterScreen
         Me.Text = "Form_Alert"
         Me.ResumeLayout(False)

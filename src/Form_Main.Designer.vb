@@ -349,6 +349,7 @@ Partial Class Form_Main
         Me.MaximumSize = New System.Drawing.Size(300, 52)
         Me.MinimumSize = New System.Drawing.Size(52, 52)
         Me.Name = "Form_Main"
+        Me.ShowInTaskbar = False
         Me.Text = "File Wiper"
         Me.TopMost = True
         CType(Me.PictureBox_Trashcan, System.ComponentModel.ISupportInitialize).EndInit()

@@ -520,7 +520,7 @@ Public Class Form_Main
         Else
             ToolStripMenuItem_Shell.Checked = False
 
-            Delete_ShortCut("File Wiper", False)
+            Delete_ShortCut("擦除文件", False)
         End If
     End Sub
 

@@ -48,7 +48,7 @@ Public Class Form_Wiper
             Dim checkLoaded As Boolean = True
             Dim argsApp As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Application.CommandLineArgs
 
-            Init_Data()
+            Init_PRG_Data(Application.ExecutablePath)
 
             If argsApp.Count = 0 Then
                 Try
@@ -143,7 +143,7 @@ Public Class Form_Wiper
                 ' Command-line arguments are treated as files to wipe; the form stays hidden and
                 ' Load blocks here until the wipe ends, then the program exits below.
                 If argsApp.Count > 0 Then
-                    DAT_WipeCommand = True
+                    DAT_Command = True
                     Me.Visible = False
                     Application.DoEvents()
                     For Each arg As String In argsApp
@@ -210,7 +210,7 @@ Public Class Form_Wiper
                     ToolStripMenuItem_CkUpdStartup.Checked = True
                     ' Command-line runs check for updates at most once per day. The stamp joins
                     ' year, month and day without zero padding.
-                    If DAT_WipeCommand = True Then
+                    If DAT_Command = True Then
                         Dim tLastCheck As String = Config_Read("checkUpdateLast", "")
                         Dim thisDate As String = Now.Year & Now.Month & Now.Day
                         If tLastCheck = thisDate Then
@@ -228,12 +228,12 @@ Public Class Form_Wiper
 
                 WEB_Verify_MD5_EXE()
 
-                Donate_Check(DAT_WipeCommand)
+                Donate_Check(DAT_Command)
                 Try
                     ' When the daily check was skipped, the stats ping is skipped too.
                     If CheckUpd = True Then
                         Dim KindStats As String = ""
-                        If DAT_WipeCommand = True Then
+                        If DAT_Command = True Then
                             KindStats = "CL"
                         End If
 
@@ -246,7 +246,7 @@ Public Class Form_Wiper
 
                 ' Before exiting, waits for the donate and download forms to close, so
                 ' Application.Exit does not close them mid-use.
-                If DAT_WipeCommand = True Then
+                If DAT_Command = True Then
                     Application.DoEvents()
                     Do While Form_Donate.Visible = True
                         Application.DoEvents()
