@@ -4,6 +4,7 @@ Imports Microsoft.Win32
 Imports Xunit
 
 Public Class ProgramTests
+    Inherits ProgramTest
 
     <Fact>
     Public Sub The_interactive_start_shows_the_trashcan_and_makes_the_Send_to_shortcut()

@@ -60,3 +60,17 @@ Friend Module TestProgram
     End Function
 
 End Module
+
+''' <summary>
+''' Each test ends by disposing the main window and its tray icon, which Mono's NotifyIcon(container)
+''' leaves out of the window's components: left to the finalizer, it would hide itself after the display has gone.
+''' </summary>
+Public MustInherit Class ProgramTest
+    Implements IDisposable
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        Forms().Form_Main.NotifyIcon_Wiper.Dispose()
+        Forms().Form_Main = Nothing
+    End Sub
+
+End Class

@@ -3,6 +3,7 @@ Imports Free_File_Wiper
 Imports Xunit
 
 Public Class UpdateTests
+    Inherits ProgramTest
 
     <Fact>
     Public Sub A_newer_build_opens_the_download_which_puts_it_in_place()

@@ -4,6 +4,7 @@ Imports Free_File_Wiper
 Imports Xunit
 
 Public Class WipeTests
+    Inherits ProgramTest
 
     ' A file and a folder holding nested files, as the user hands them over.
     Private Function Targets() As String()
