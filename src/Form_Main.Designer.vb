@@ -8,6 +8,7 @@ Partial Class Form_Main
         Try
             If disposing AndAlso components IsNot Nothing Then
                 components.Dispose()
+                NotifyIcon_Wiper.Dispose()
             End If
         Finally
             MyBase.Dispose(disposing)

@@ -35,6 +35,11 @@ Public Class Form_Main
         PRG_Exit = True
     End Sub
 
+    Private Sub Form_Main_Shown(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Shown
+        ' The application shows the main form after Load, so a start hidden by Load is hidden again here.
+        If Not FRM_Visible Then Me.Visible = False
+    End Sub
+
     Private Sub Form_Wiper_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim args As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Application.CommandLineArgs

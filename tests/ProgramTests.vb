@@ -9,24 +9,30 @@ Public Class ProgramTests
     <Fact>
     Public Sub The_interactive_start_shows_the_trashcan_and_makes_the_Send_to_shortcut()
         Dim my_Exe As String = New_Program()
-        Dim my_Info As New Diagnostics.ProcessStartInfo("mono", """" & my_Exe & """")
-        my_Info.WorkingDirectory = Path.GetDirectoryName(my_Exe)
-        my_Info.UseShellExecute = False
-        For Each my_Library As String In Directory.GetFiles(Path.GetDirectoryName(Built), "System.*.dll")
-            File.Copy(my_Library, Path.Combine(my_Info.WorkingDirectory, Path.GetFileName(my_Library)))
-        Next
 
-        Using my_Process As Diagnostics.Process = Diagnostics.Process.Start(my_Info)
-            Dim my_Link As String = Path.Combine(my_Info.WorkingDirectory, "擦除文件.lnk")
-            Dim my_End As Date = Now.AddSeconds(60)
-            Do Until Config_Read("donateShown", "") <> "" Or Now > my_End
-                Threading.Thread.Sleep(200)
-            Loop
+        Using my_Process As Diagnostics.Process = Start_Program(my_Exe)
+            Dim my_Link As String = Path.Combine(Path.GetDirectoryName(my_Exe), "擦除文件.lnk")
+            Dim my_Shown As Boolean = Trashcan_Shown()
             Assert.False(my_Process.HasExited)
             my_Process.Kill()
 
+            Assert.True(my_Shown)
             Assert.Contains("TargetPath=" & my_Exe, File.ReadAllLines(my_Link))
             Assert.Equal("", Log())
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub A_start_hidden_shows_no_trashcan()
+        Dim my_Exe As String = New_Program()
+        Config_Save("startHidden", "Y", "", False, False)
+
+        Using my_Process As Diagnostics.Process = Start_Program(my_Exe)
+            Dim my_Shown As Boolean = Trashcan_Shown()
+            Assert.False(my_Process.HasExited)
+            my_Process.Kill()
+
+            Assert.False(my_Shown)
         End Using
     End Sub
 

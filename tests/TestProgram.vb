@@ -55,6 +55,34 @@ Friend Module TestProgram
         Return Global.Free_File_Wiper.My.MyProject.Forms
     End Function
 
+    ''' <summary>The program started in its folder, once its start has come to the donation check.</summary>
+    Friend Function Start_Program(ByVal my_Exe As String) As Diagnostics.Process
+        Dim my_Info As New Diagnostics.ProcessStartInfo("mono", """" & my_Exe & """")
+        my_Info.WorkingDirectory = Path.GetDirectoryName(my_Exe)
+        my_Info.UseShellExecute = False
+        For Each my_Library As String In Directory.GetFiles(Path.GetDirectoryName(Built), "System.*.dll")
+            File.Copy(my_Library, Path.Combine(my_Info.WorkingDirectory, Path.GetFileName(my_Library)))
+        Next
+
+        Start_Program = Diagnostics.Process.Start(my_Info)
+        Dim my_End As Date = Now.AddSeconds(60)
+        Do Until Config_Read("donateShown", "") <> "" Or Now > my_End
+            Threading.Thread.Sleep(200)
+        Loop
+    End Function
+
+    ''' <summary>Whether the trashcan window is on the display, 3 s after the start has run (xdotool).</summary>
+    Friend Function Trashcan_Shown() As Boolean
+        Threading.Thread.Sleep(3000)
+        Dim my_Info As New Diagnostics.ProcessStartInfo("xdotool", "search --onlyvisible --name ""^File Wiper$""")
+        my_Info.UseShellExecute = False
+        my_Info.RedirectStandardOutput = True
+        Using my_Process As Diagnostics.Process = Diagnostics.Process.Start(my_Info)
+            Trashcan_Shown = my_Process.StandardOutput.ReadToEnd().Trim() <> ""
+            my_Process.WaitForExit()
+        End Using
+    End Function
+
     Friend Function Log() As String
         Return If(File.Exists(PRG_LogFile), File.ReadAllText(PRG_LogFile), "")
     End Function
@@ -62,14 +90,13 @@ Friend Module TestProgram
 End Module
 
 ''' <summary>
-''' Each test ends by disposing the main window and its tray icon, which Mono's NotifyIcon(container)
-''' leaves out of the window's components: left to the finalizer, it would hide itself after the display has gone.
+''' Each test ends by disposing the main window, and so its tray icon: left to the finalizer, it would hide
+''' itself after the display has gone.
 ''' </summary>
 Public MustInherit Class ProgramTest
     Implements IDisposable
 
     Public Sub Dispose() Implements IDisposable.Dispose
-        Forms().Form_Main.NotifyIcon_Wiper.Dispose()
         Forms().Form_Main = Nothing
     End Sub
 
