@@ -480,6 +480,21 @@ Public Class Form_Alert
             If Form_Progress.Visible Then
                 Form_Progress.Close_Form_Progress()
             End If
+            ' A failure that stops the wipe (such as a subfolder that cannot be read) is logged and
+            ' reported like the failed files, and the cursor and icons are set back.
+            Update_LOG("ERROR [Button_Wipe_Click] [" & ex.Message & "]", False, "", False)
+            DAT_WipeError = ex.Message
+            Form_Main.Cursor = Cursors.Default
+            Form_Main.PictureBox_Trashcan.Image = Form_Main.PictureBox_Blu.Image
+            Form_Main.NotifyIcon_Wiper.Icon = Form_Main.NotifyIcon_Blu.Icon
+            Try
+                Form_Main.NotifyIcon_Wiper.BalloonTipIcon = ToolTipIcon.Error
+                Form_Main.NotifyIcon_Wiper.BalloonTipTitle = "警告!"
+                Form_Main.NotifyIcon_Wiper.BalloonTipText = "擦除这些文件时出现了一些错误:" & Chr(13) & Chr(10) & ex.Message
+                Form_Main.NotifyIcon_Wiper.ShowBalloonTip(60000)
+            Catch
+            End Try
+            Me.Dispose()
         End Try
     End Sub
 

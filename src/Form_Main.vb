@@ -269,10 +269,9 @@ Public Class Form_Main
             If DAT_Command Then
 
                 my_IniDataLastCheck = Config_Read("checkUpdateLast", "", False)
-                ' The daily key is Year, Month and Day concatenated with no padding. In
-                ' command-line mode the update check is skipped when this key equals the stored
-                ' one, so it runs at most once per stored key.
-                my_IniDataThisCheck = Now.Year & Now.Month & Now.Day
+                ' The daily key is the date as yyyyMMdd. In command-line mode the update check is
+                ' skipped when this key equals the stored one, so it runs at most once per day.
+                my_IniDataThisCheck = Now.ToString("yyyyMMdd")
 
                 If my_IniDataLastCheck = my_IniDataThisCheck Then
                     passArr = False
@@ -478,7 +477,7 @@ Public Class Form_Main
         Else
             ' The default position is the bottom-right corner of the primary working area, 1 pixel
             ' in from the right edge.
-            Me.Location = New Point(Screen.PrimaryScreen.WorkingArea.Width - Me.Width - 1, Screen.PrimaryScreen.WorkingArea.Height - Me.Height)
+            Me.Location = New Point(Screen.PrimaryScreen.WorkingArea.Right - Me.Width - 1, Screen.PrimaryScreen.WorkingArea.Bottom - Me.Height)
         End If
 
     End Sub

@@ -39,7 +39,7 @@ Public Class Form_Progress
 
             ' Width - 1 and Height - 1 because DrawRectangle covers one pixel more than its size,
             ' and the border would fall outside the form.
-            e.Graphics.DrawRectangle(New Pen(Drawing.Color.Black, 1), New Rectangle(0, 0, CInt(Me.Width - 1), CInt(Me.Height - 1)))
+            e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, CInt(Me.Width - 1), CInt(Me.Height - 1)))
 
         Catch ex As Exception
 
@@ -100,7 +100,7 @@ Public Class Form_Progress
             C_X = Form_Main.Location.X + Form_Main.Size.Width + 1 ' X
             ' If there is no room to the right of the main window, the form goes to its left,
             ' aligned with its bottom edge.
-            If C_X + Me.Size.Width > Screen.PrimaryScreen.WorkingArea.Width Then
+            If C_X + Me.Size.Width > Screen.PrimaryScreen.WorkingArea.Right Then
                 C_X = Form_Main.Location.X - Me.Size.Width - 1
             End If
             Me.Location = New System.Drawing.Point(C_X, Form_Main.Location.Y + Form_Main.Size.Height - Me.Height) ' Y
@@ -108,8 +108,8 @@ Public Class Form_Progress
         Else ' a destra sotto
 
             ' Bottom-right corner of the primary screen's working area, inset by 1 px.
-            C_X = Screen.PrimaryScreen.WorkingArea.Width - Me.Size.Width - 1 ' X
-            C_Y = Screen.PrimaryScreen.WorkingArea.Height - Me.Size.Height - 1 ' Y
+            C_X = Screen.PrimaryScreen.WorkingArea.Right - Me.Size.Width - 1 ' X
+            C_Y = Screen.PrimaryScreen.WorkingArea.Bottom - Me.Size.Height - 1 ' Y
             Me.Location = New System.Drawing.Point(C_X, C_Y)
 
         End If

@@ -105,6 +105,8 @@ Public Class Form_Wiper
                     ToolStripMenuItem_HideStatus.Checked = False
                 End If
 
+                ToolStripMenuItem_waitFlush.Checked = (Config_Read("waitFlush", "") = "Y")
+
                 ' The form shrinks to 52x52 and starts just past the right edge of the working
                 ' area. It stays out of sight until it is positioned or hidden below.
                 Me.Size = MyBase.MinimumSize
@@ -187,7 +189,7 @@ Public Class Form_Wiper
                     ' Default spot is the bottom-right corner. Example: a 1920x1040 working area
                     ' and a 52x52 form give (1867, 988).
                     If posX = "" Or posY = "" Then
-                        Me.Location = New Point((My.Computer.Screen.WorkingArea.Width - Me.Width - 1), (My.Computer.Screen.WorkingArea.Height - Me.Height))
+                        Me.Location = New Point((My.Computer.Screen.WorkingArea.Right - Me.Width - 1), (My.Computer.Screen.WorkingArea.Bottom - Me.Height))
                     Else
                         ' Convert.ToInt16 throws on non-numeric or out-of-range text. The outer
                         ' Catch then logs it and skips the rest of Load.
@@ -208,11 +210,11 @@ Public Class Form_Wiper
                 Dim CheckUpd As Boolean = True
                 If Config_Read("checkUpdate", "") <> "N" Then
                     ToolStripMenuItem_CkUpdStartup.Checked = True
-                    ' Command-line runs check for updates at most once per day. The stamp joins
-                    ' year, month and day without zero padding.
+                    ' Command-line runs check for updates at most once per day. The stamp is the
+                    ' date as yyyyMMdd.
                     If DAT_Command = True Then
                         Dim tLastCheck As String = Config_Read("checkUpdateLast", "")
-                        Dim thisDate As String = Now.Year & Now.Month & Now.Day
+                        Dim thisDate As String = Now.ToString("yyyyMMdd")
                         If tLastCheck = thisDate Then
                             CheckUpd = False
                         Else

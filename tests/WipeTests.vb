@@ -16,15 +16,20 @@ Public Class WipeTests
         Return New String() {Path.Combine(my_Dir, "file.txt"), Path.Combine(my_Dir, "folder")}
     End Function
 
+    ' Drops the paths on the trashcan, as the user does.
+    Private Sub Drop(ByVal my_Paths() As String)
+        Dim my_Main = Forms().Form_Main
+        Dim my_Drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, my_Paths), 0, 0, 0, DragDropEffects.Link, DragDropEffects.Link)
+        GetType(Form_Main).GetMethod("Form_Wiper_DragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(my_Main, New Object() {my_Main, my_Drop})
+    End Sub
+
     <Fact>
     Public Sub A_drop_on_the_trashcan_wipes_the_files_and_folders()
         New_Program()
         Config_Save("autoConfirm", "Y", "", False, False)
         Dim my_Paths() As String = Targets()
-        Dim my_Main = Forms().Form_Main
-        Dim my_Drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, my_Paths), 0, 0, 0, DragDropEffects.Link, DragDropEffects.Link)
 
-        GetType(Form_Main).GetMethod("Form_Wiper_DragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(my_Main, New Object() {my_Main, my_Drop})
+        Drop(my_Paths)
 
         Assert.False(File.Exists(my_Paths(0)))
         Assert.False(Directory.Exists(my_Paths(1)))
@@ -50,6 +55,26 @@ Public Class WipeTests
         Assert.Equal(my_Missing & vbCrLf, DAT_WipeError)
         Assert.Contains("ERROR [WipeFile] [" & my_Missing & "]", Log())
         Assert.Contains("ERROR [Wipe_FileName] [" & my_Missing & "]", Log())
+    End Sub
+
+    <Fact>
+    Public Sub A_folder_that_cannot_be_read_is_reported_and_the_trashcan_set_back()
+        New_Program()
+        Config_Save("autoConfirm", "Y", "", False, False)
+        Dim my_Paths() As String = Targets()
+        Dim my_Locked As String = Path.Combine(my_Paths(1), "sub")
+        Diagnostics.Process.Start("chmod", "000 """ & my_Locked & """").WaitForExit()
+        Dim my_Main = Forms().Form_Main
+
+        Drop(my_Paths)
+        Diagnostics.Process.Start("chmod", "700 """ & my_Locked & """").WaitForExit()
+
+        Assert.Contains(my_Locked, DAT_WipeError)
+        Assert.Contains("ERROR [Button_Wipe_Click] [", Log())
+        Assert.Equal(Cursors.Default, my_Main.Cursor)
+        Assert.Same(my_Main.PictureBox_Blu.Image, my_Main.PictureBox_Trashcan.Image)
+        Assert.Same(my_Main.NotifyIcon_Blu.Icon, my_Main.NotifyIcon_Wiper.Icon)
+        Assert.False(Forms().Form_Alert.Visible)
     End Sub
 
     <Fact>
