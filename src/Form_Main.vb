@@ -2,7 +2,7 @@ Public Class Form_Main
 
     Public FRM_Visible As Boolean
 
-    Private Sub Form_Wiper_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles Me.DragDrop, PictureBox_Trashcan.DragDrop
+    Private Sub Form_Main_DragDrop(ByVal sender As Object, ByVal e As DragEventArgs) Handles Me.DragDrop, PictureBox_Trashcan.DragDrop
 
         Try
             Dim my_array As Array
@@ -22,7 +22,7 @@ Public Class Form_Main
 
     End Sub
 
-    Private Sub Form_Wiper_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter, PictureBox_Trashcan.DragEnter
+    Private Sub Form_Main_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Me.DragEnter, PictureBox_Trashcan.DragEnter
         'Checks to see if an object of FileDrop was dropped
         If e.Data.GetDataPresent(DataFormats.FileDrop) Then
             'Sets the efect of the drag and drop
@@ -40,7 +40,7 @@ Public Class Form_Main
         If Not FRM_Visible Then Me.Visible = False
     End Sub
 
-    Private Sub Form_Wiper_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub Form_Main_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         Try
             Dim args As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Application.CommandLineArgs
 
@@ -655,7 +655,7 @@ Public Class Form_Main
     Private PRV_DeltaX As Integer
     Private PRV_DeltaY As Integer
 
-    Sub Form_Wiper_MouseDown(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown, PictureBox_Trashcan.MouseDown
+    Sub Form_Main_MouseDown(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseDown, PictureBox_Trashcan.MouseDown
 
         ' The lock is read from the config on each press, not from the menu's check state.
         If Config_Read("lockPosition", "", False) = "Y" Then Exit Sub
@@ -672,7 +672,7 @@ Public Class Form_Main
         End If
     End Sub
 
-    Public Sub Form_Wiper_MouseUp(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseUp, PictureBox_Trashcan.MouseUp
+    Public Sub Form_Main_MouseUp(ByVal Sender As Object, ByVal e As MouseEventArgs) Handles Me.MouseUp, PictureBox_Trashcan.MouseUp
 
         If e.Button = Windows.Forms.MouseButtons.Left Then
             Timer_POS.Enabled = False

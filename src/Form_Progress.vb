@@ -198,13 +198,13 @@ Public Class Form_Progress
     Private Sub Form_Progress_MouseDown(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseDown, Label_File.MouseDown, Label_Cur_Back.MouseDown, Label_Cur_Progress.MouseDown, Label_Pass.MouseDown
         ' Left-button presses are passed to the main window only while it is visible.
         If e.Button = Windows.Forms.MouseButtons.Left And Form_Main.FRM_Visible Then
-            Form_Main.Form_Wiper_MouseDown(sender, e)
+            Form_Main.Form_Main_MouseDown(sender, e)
         End If
     End Sub
 
     Private Sub Form_Progress_MouseUp(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseUp, Label_File.MouseUp, Label_Cur_Back.MouseUp, Label_Cur_Progress.MouseUp, Label_Pass.MouseUp
         If e.Button = Windows.Forms.MouseButtons.Left And Form_Main.FRM_Visible Then
-            Form_Main.Form_Wiper_MouseUp(sender, e)
+            Form_Main.Form_Main_MouseUp(sender, e)
         End If
     End Sub
 

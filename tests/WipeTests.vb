@@ -20,7 +20,7 @@ Public Class WipeTests
     Private Sub Drop(ByVal my_Paths() As String)
         Dim my_Main = Forms().Form_Main
         Dim my_Drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, my_Paths), 0, 0, 0, DragDropEffects.Link, DragDropEffects.Link)
-        GetType(Form_Main).GetMethod("Form_Wiper_DragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(my_Main, New Object() {my_Main, my_Drop})
+        GetType(Form_Main).GetMethod("Form_Main_DragDrop", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(my_Main, New Object() {my_Main, my_Drop})
     End Sub
 
     <Fact>
