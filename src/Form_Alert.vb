@@ -104,14 +104,14 @@ Public Class Form_Alert
             '
             ' 创建一个Hashtable对象用于记录出错的文件
             '
-            Dim ATRT_List As New Hashtable
+            Dim my_DelFiles_List As New Hashtable
             '
             ' 为路径/文件设置变量
             '
-            Dim ATRT_File_Path As String = ""
-            ' Loop variable for the top-level entries in DAT_WipeFiles. ATRT_File_Path is used for
+            Dim my_File_Path As String = ""
+            ' Loop variable for the top-level entries in DAT_WipeFiles. my_File_Path is used for
             ' files found inside a folder.
-            Dim ATRT_File_Name As String = ""
+            Dim my_File_Name As String = ""
             '
             ' 目录中的文件列表
             '
@@ -119,15 +119,15 @@ Public Class Form_Alert
             '
             ' 设置错误记录和计数变量
             '
-            Dim Erv_DelFiles_Exists As Boolean = False
+            Dim my_DelFiles_Exists As Boolean = False
             ' Failed paths separated by CRLF, each listed once however many stages fail on it.
-            Dim Erv_DelFiles As String = ""
+            Dim my_DelFiles As String = ""
             ' Counts files sent to WipeFile. It is the total shown in the removal stage and stays
             ' 0 when DAT_WipePasses is 0.
-            Dim Erv_File_Count As Int64 = 0
-            ' Counts files handled in the removal stage. It runs against Erv_File_Count on the
+            Dim my_File_Count As Int64 = 0
+            ' Counts files handled in the removal stage. It runs against my_File_Count on the
             ' progress bar.
-            Dim Erv_File_Current As Int64 = 0
+            Dim my_File_Current As Int64 = 0
             ' Decides whether the progress form is shown and updated.
             Dim sw_progress As Boolean
 
@@ -170,7 +170,7 @@ Public Class Form_Alert
             If sw_progress = True Then
                 ' A folder adds every file in all its subfolders, and any other entry adds 1. For
                 ' example, a folder holding 3 files in subfolders plus one single file gives 4.
-                For Each ATRT_File_Name In DAT_WipeFiles
+                For Each my_File_Name In DAT_WipeFiles
                     '
                     ' 如果程序被中止
                     '
@@ -183,11 +183,11 @@ Public Class Form_Alert
                     '
                     ' 如果是目录
                     '
-                    If Directory.Exists(ATRT_File_Name) = True Then
+                    If Directory.Exists(my_File_Name) = True Then
                         '
                         ' 检查其内容
                         '
-                        tmpFiles = Directory.GetFiles(ATRT_File_Name, "*.*", System.IO.SearchOption.AllDirectories)
+                        tmpFiles = Directory.GetFiles(my_File_Name, "*.*", System.IO.SearchOption.AllDirectories)
                         '
                         ' 累加目录中的文件数
                         '
@@ -205,7 +205,7 @@ Public Class Form_Alert
                     ' 更新处理仪表
                     '
                     Form_Progress.Update_Progress_Bar("", "*", 0, 0)
-                Next ATRT_File_Name
+                Next my_File_Name
             End If
             '
             ' 如果需要覆写数据
@@ -214,7 +214,7 @@ Public Class Form_Alert
                 '
                 ' 覆写数据文件
                 '
-                For Each ATRT_File_Name In DAT_WipeFiles
+                For Each my_File_Name In DAT_WipeFiles
                     '
                     ' 如果程序被中止
                     '
@@ -227,15 +227,15 @@ Public Class Form_Alert
                     '
                     ' 如果是目录
                     '
-                    If Directory.Exists(ATRT_File_Name) = True Then
+                    If Directory.Exists(my_File_Name) = True Then
                         '
                         ' 检查其内容
                         '
-                        tmpFiles = Directory.GetFiles(ATRT_File_Name, "*.*", System.IO.SearchOption.AllDirectories)
+                        tmpFiles = Directory.GetFiles(my_File_Name, "*.*", System.IO.SearchOption.AllDirectories)
                         '
                         ' 一个一个擦除文件
                         '
-                        For Each ATRT_File_Path In tmpFiles
+                        For Each my_File_Path In tmpFiles
                             '
                             ' 如果程序被中止
                             '
@@ -248,7 +248,7 @@ Public Class Form_Alert
                             '
                             ' 设置内部文件数
                             '
-                            Erv_File_Count += 1
+                            my_File_Count += 1
                             '
                             ' 累积值 DAT_Wipe_CurFile
                             '
@@ -256,25 +256,25 @@ Public Class Form_Alert
                             '
                             ' 安全删除文件
                             '
-                            If WipeFile(ATRT_File_Path, CInt(DAT_WipePasses)) = False Then
+                            If WipeFile(my_File_Path, DAT_WipePasses) = False Then
                                 '
                                 ' 设置失败
                                 '
-                                Erv_DelFiles_Exists = True
+                                my_DelFiles_Exists = True
                                 '
                                 ' 添加到错误文件列表
                                 '
-                                If ATRT_List.Contains(ATRT_File_Path) = False Then
+                                If my_DelFiles_List.Contains(my_File_Path) = False Then
                                     ' Hashtable.Add throws on a duplicate key, so Contains is
                                     ' checked first. This lets a path that fails both overwrite
                                     ' and name removal appear only once.
-                                    ATRT_List.Add(ATRT_File_Path, ATRT_File_Path)
+                                    my_DelFiles_List.Add(my_File_Path, my_File_Path)
                                     ' CRLF separates entries, so the balloon shows one path per
                                     ' line.
-                                    Erv_DelFiles &= ATRT_File_Path & Chr(13) & Chr(10)
+                                    my_DelFiles &= my_File_Path & vbCrLf
                                 End If
                             End If
-                        Next ATRT_File_Path
+                        Next my_File_Path
                         '
                         ' 如果单个文件
                         '
@@ -282,7 +282,7 @@ Public Class Form_Alert
                         '
                         ' 设置内部文件数
                         '
-                        Erv_File_Count += 1
+                        my_File_Count += 1
                         '
                         ' 累积值 DAT_Wipe_CurFile
                         '
@@ -290,27 +290,27 @@ Public Class Form_Alert
                         '
                         ' 安全删除文件
                         '
-                        If WipeFile(ATRT_File_Name, CInt(DAT_WipePasses)) = False Then
+                        If WipeFile(my_File_Name, DAT_WipePasses) = False Then
                             '
                             ' 设置失败
                             '
-                            Erv_DelFiles_Exists = True
+                            my_DelFiles_Exists = True
                             '
                             ' 添加到错误文件列表
                             '
-                            If ATRT_List.Contains(ATRT_File_Name) = False Then
+                            If my_DelFiles_List.Contains(my_File_Name) = False Then
                                 ' Same duplicate check for a single-file entry.
-                                ATRT_List.Add(ATRT_File_Name, ATRT_File_Name)
-                                Erv_DelFiles &= ATRT_File_Name & Chr(13) & Chr(10)
+                                my_DelFiles_List.Add(my_File_Name, my_File_Name)
+                                my_DelFiles &= my_File_Name & vbCrLf
                             End If
                         End If
                     End If
-                Next ATRT_File_Name
+                Next my_File_Name
             End If
             '
             ' 移除目录和文件名
             '
-            For Each ATRT_File_Name In DAT_WipeFiles
+            For Each my_File_Name In DAT_WipeFiles
                 '
                 ' 如果程序被中止
                 '
@@ -323,15 +323,15 @@ Public Class Form_Alert
                 '
                 ' 如果是目录
                 '
-                If Directory.Exists(ATRT_File_Name) = True Then
+                If Directory.Exists(my_File_Name) = True Then
                     '
                     ' 检查其内容
                     '
-                    tmpFiles = Directory.GetFiles(ATRT_File_Name, "*.*", System.IO.SearchOption.AllDirectories)
+                    tmpFiles = Directory.GetFiles(my_File_Name, "*.*", System.IO.SearchOption.AllDirectories)
                     '
                     ' 处理是一个一个的
                     '
-                    For Each ATRT_File_Path In tmpFiles
+                    For Each my_File_Path In tmpFiles
                         '
                         ' 如果程序被中止
                         '
@@ -344,79 +344,79 @@ Public Class Form_Alert
                         '
                         ' 设置当前文件数
                         '
-                        Erv_File_Current += 1
+                        my_File_Current += 1
                         '
                         ' 更新处理仪表
                         '
-                        If sw_progress = True Then Form_Progress.Update_Progress_Bar("", "", Erv_File_Current, Erv_File_Count)
+                        If sw_progress = True Then Form_Progress.Update_Progress_Bar("", "", my_File_Current, my_File_Count)
                         '
                         ' 删除文件名
                         '
-                        If Wipe_FileName(ATRT_File_Path) = False Then
+                        If Wipe_FileName(my_File_Path) = False Then
                             '
                             ' 设置失败
                             '
-                            Erv_DelFiles_Exists = True
+                            my_DelFiles_Exists = True
                             '
                             ' 添加到错误文件列表
                             '
-                            If ATRT_List.Contains(ATRT_File_Path) = False Then
+                            If my_DelFiles_List.Contains(my_File_Path) = False Then
                                 ' The same path may already be listed from the overwrite stage.
-                                ATRT_List.Add(ATRT_File_Path, ATRT_File_Path)
-                                Erv_DelFiles &= ATRT_File_Path & Chr(13) & Chr(10)
+                                my_DelFiles_List.Add(my_File_Path, my_File_Path)
+                                my_DelFiles &= my_File_Path & vbCrLf
                             End If
                         End If
-                    Next ATRT_File_Path
+                    Next my_File_Path
                     '
                     ' 删除目录
                     '
                     Try
                         ' The recursive delete removes the folder tree and anything still inside
                         ' it. On failure, the folder itself is listed.
-                        Directory.Delete(ATRT_File_Name, True)
+                        Directory.Delete(my_File_Name, True)
                     Catch ex As Exception
                         '
                         ' 设置失败
                         '
-                        Erv_DelFiles_Exists = True
+                        my_DelFiles_Exists = True
                         '
                         ' 添加到错误文件列表
                         '
-                        If ATRT_List.Contains(ATRT_File_Name) = False Then
+                        If my_DelFiles_List.Contains(my_File_Name) = False Then
                             ' The folder path is recorded, not the files inside it.
-                            ATRT_List.Add(ATRT_File_Name, ATRT_File_Name)
-                            Erv_DelFiles &= ATRT_File_Name & Chr(13) & Chr(10)
+                            my_DelFiles_List.Add(my_File_Name, my_File_Name)
+                            my_DelFiles &= my_File_Name & vbCrLf
                         End If
                     End Try
                 Else
                     '
                     ' 设置当前文件数
                     '
-                    Erv_File_Current += 1
+                    my_File_Current += 1
                     '
                     ' 更新处理仪表
                     '
-                    If sw_progress = True Then Form_Progress.Update_Progress_Bar("", "", Erv_File_Current, Erv_File_Count)
+                    If sw_progress = True Then Form_Progress.Update_Progress_Bar("", "", my_File_Current, my_File_Count)
                     '
                     ' 删除文件名
                     '
-                    If Wipe_FileName(ATRT_File_Name) = False Then
+                    If Wipe_FileName(my_File_Name) = False Then
                         '
                         ' 设置失败
                         '
-                        Erv_DelFiles_Exists = True
+                        my_DelFiles_Exists = True
                         '
                         ' 添加到错误文件列表
                         '
-                        If ATRT_List.Contains(ATRT_File_Name) = False Then
+                        If my_DelFiles_List.Contains(my_File_Name) = False Then
                             ' A top-level file that failed overwriting is not listed a second
                             ' time.
-                            ATRT_List.Add(ATRT_File_Name, ATRT_File_Name)
-                            Erv_DelFiles &= ATRT_File_Name & Chr(13) & Chr(10)
+                            my_DelFiles_List.Add(my_File_Name, my_File_Name)
+                            my_DelFiles &= my_File_Name & vbCrLf
                         End If
                     End If
                 End If
-            Next ATRT_File_Name
+            Next my_File_Name
             '
             ' 如果存在错误
             '
@@ -425,8 +425,8 @@ Public Class Form_Alert
             Form_Main.NotifyIcon_Wiper.Icon = Form_Main.NotifyIcon_Blu.Icon
             ' DAT_WipeError keeps the failure list for later use. It is cleared when nothing
             ' failed, so an earlier run's errors do not carry over.
-            If Erv_DelFiles_Exists = True Then
-                DAT_WipeError = Erv_DelFiles
+            If my_DelFiles_Exists = True Then
+                DAT_WipeError = my_DelFiles
                 '
                 ' 如果系统支持
                 '
@@ -437,7 +437,7 @@ Public Class Form_Alert
                     Form_Main.NotifyIcon_Wiper.BalloonTipIcon = ToolTipIcon.Error
                     Form_Main.NotifyIcon_Wiper.BalloonTipTitle = "警告!"
                     ' The message lists each failed path on its own line.
-                    Form_Main.NotifyIcon_Wiper.BalloonTipText = "擦除这些文件时出现了一些错误:" & Chr(13) & Chr(10) & Erv_DelFiles
+                    Form_Main.NotifyIcon_Wiper.BalloonTipText = "擦除这些文件时出现了一些错误:" & vbCrLf & my_DelFiles
                     ' The timeout is in milliseconds, so 60000 is one minute.
                     Form_Main.NotifyIcon_Wiper.ShowBalloonTip(60000)
                 Catch ex As Exception
@@ -490,7 +490,7 @@ Public Class Form_Alert
             Try
                 Form_Main.NotifyIcon_Wiper.BalloonTipIcon = ToolTipIcon.Error
                 Form_Main.NotifyIcon_Wiper.BalloonTipTitle = "警告!"
-                Form_Main.NotifyIcon_Wiper.BalloonTipText = "擦除这些文件时出现了一些错误:" & Chr(13) & Chr(10) & ex.Message
+                Form_Main.NotifyIcon_Wiper.BalloonTipText = "擦除这些文件时出现了一些错误:" & vbCrLf & ex.Message
                 Form_Main.NotifyIcon_Wiper.ShowBalloonTip(60000)
             Catch
             End Try
