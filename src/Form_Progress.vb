@@ -39,7 +39,7 @@ Public Class Form_Progress
 
             ' Width - 1 and Height - 1 because DrawRectangle covers one pixel more than its size,
             ' and the border would fall outside the form.
-            e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, CInt(Me.Width - 1), CInt(Me.Height - 1)))
+            e.Graphics.DrawRectangle(Pens.Black, New Rectangle(0, 0, Me.Width - 1, Me.Height - 1))
 
         Catch ex As Exception
 
@@ -87,10 +87,9 @@ Public Class Form_Progress
 
     Public Sub Set_Form_Position()
 
-        Dim POS_X, POS_Y, C_X, C_Y As Integer
+        Dim C_X, C_Y As Integer
 
         ' calcolo la X e la Y
-        POS_X = 0
         C_X = 0
         C_Y = 0
 
@@ -118,13 +117,13 @@ Public Class Form_Progress
 
     Public Sub Update_Progress_Bar(ByVal my_File As String, ByVal my_Pass As String, ByVal my_CurPos As Long, ByVal my_Tot As Long)
 
-        Dim DAT_Prv_Val_LNG As Long
-        Dim DAT_Is_File As Boolean
+        Dim my_Bar_Width As Long
+        Dim my_Is_File As Boolean
 
         Try
 
             '-+-+-+ sommario +-+-\\
-            DAT_Is_File = True
+            my_Is_File = True
             If my_File = "" Then
 
                 If my_Pass = "" Then
@@ -134,7 +133,7 @@ Public Class Form_Progress
                     Me.Label_File.Text = "正在读取目录..."
                     Me.Label_Pass.Text = "发现文件: " & DAT_Wipe_TotFiles
                     ' While the directory is being read, the overall bar is left unchanged.
-                    DAT_Is_File = False
+                    my_Is_File = False
                 End If
 
             Else
@@ -152,34 +151,34 @@ Public Class Form_Progress
                     ' Bar width is proportional to bytes done, e.g. 50 of 200 bytes on a 210 px
                     ' bar gives Floor(50*210/200) = 52 px. A zero total gives an empty bar, and an
                     ' overflowing product falls into the Catch and also gives 0.
-                    DAT_Prv_Val_LNG = Math.Floor((my_CurPos * Me.Label_Cur_Back.Width) / my_Tot)
+                    my_Bar_Width = Math.Floor((my_CurPos * Me.Label_Cur_Back.Width) / my_Tot)
                 Else
-                    DAT_Prv_Val_LNG = 0
+                    my_Bar_Width = 0
                 End If
             Catch ex As Exception
-                DAT_Prv_Val_LNG = 0
+                my_Bar_Width = 0
             End Try
             ' Clamped so a position past the total never draws beyond the background bar.
-            If DAT_Prv_Val_LNG > Me.Label_Cur_Back.Width Then
-                DAT_Prv_Val_LNG = Me.Label_Cur_Back.Width
+            If my_Bar_Width > Me.Label_Cur_Back.Width Then
+                my_Bar_Width = Me.Label_Cur_Back.Width
             End If
-            Me.Label_Cur_Progress.Width = DAT_Prv_Val_LNG
+            Me.Label_Cur_Progress.Width = my_Bar_Width
 
             ' progress bar di default (vuota) file totali
-            If DAT_Is_File Then
+            If my_Is_File Then
                 Try
                     If DAT_Wipe_TotFiles > 0 Then
-                        DAT_Prv_Val_LNG = Math.Floor((DAT_Wipe_CurFile * Me.Label_Tot_Back.Width) / DAT_Wipe_TotFiles)
+                        my_Bar_Width = Math.Floor((DAT_Wipe_CurFile * Me.Label_Tot_Back.Width) / DAT_Wipe_TotFiles)
                     Else
-                        DAT_Prv_Val_LNG = 0
+                        my_Bar_Width = 0
                     End If
                 Catch ex As Exception
-                    DAT_Prv_Val_LNG = 0
+                    my_Bar_Width = 0
                 End Try
-                If DAT_Prv_Val_LNG > Me.Label_Tot_Back.Width Then
-                    DAT_Prv_Val_LNG = Me.Label_Tot_Back.Width
+                If my_Bar_Width > Me.Label_Tot_Back.Width Then
+                    my_Bar_Width = Me.Label_Tot_Back.Width
                 End If
-                Me.Label_Tot_Progress.Width = DAT_Prv_Val_LNG
+                Me.Label_Tot_Progress.Width = my_Bar_Width
             End If
 
             ' DoEvents lets the window repaint and take mouse input between updates.
