@@ -29,7 +29,7 @@ Partial Class Form_Main
         Me.Label_Border = New System.Windows.Forms.Label()
         Me.NotifyIcon_Wiper = New System.Windows.Forms.NotifyIcon(Me.components)
         Me.ContextMenuStrip_Wiper = New System.Windows.Forms.ContextMenuStrip(Me.components)
-        Me.ToolStripMenuItem1 = New System.Windows.Forms.ToolStripMenuItem()
+        Me.ToolStripMenuItem_WipeMethod = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem_WNone = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem_WQuick = New System.Windows.Forms.ToolStripMenuItem()
         Me.ToolStripMenuItem_WNormal = New System.Windows.Forms.ToolStripMenuItem()
@@ -103,16 +103,16 @@ Partial Class Form_Main
         'ContextMenuStrip_Wiper
         '
         Me.ContextMenuStrip_Wiper.BackColor = System.Drawing.Color.White
-        Me.ContextMenuStrip_Wiper.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem1, Me.ToolStripSeparator1, Me.ToolStripMenuItem_Lock, Me.ToolStripMenuItem_StartHidden, Me.ToolStripMenuItem_HideStatus, Me.ToolStripMenuItem_AutoConfirm, Me.ToolStripSeparator2, Me.ToolStripMenuItem_OpacityN, Me.ToolStripMenuItem_OpacityT7, Me.ToolStripMenuItem_OpacityT5, Me.ToolStripSeparator5, Me.ToolStripMenuItem_Autostart, Me.ToolStripMenuItem_Shell, Me.ToolStripSeparator3, Me.ToolStripMenuItem_CkUpd, Me.ToolStripSeparator4, Me.ToolStripMenuItem_Donate, Me.ToolStripMenuItem_Help, Me.ToolStripMenuItem_About, Me.ToolStripMenuItem_Exit})
+        Me.ContextMenuStrip_Wiper.Items.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem_WipeMethod, Me.ToolStripSeparator1, Me.ToolStripMenuItem_Lock, Me.ToolStripMenuItem_StartHidden, Me.ToolStripMenuItem_HideStatus, Me.ToolStripMenuItem_AutoConfirm, Me.ToolStripSeparator2, Me.ToolStripMenuItem_OpacityN, Me.ToolStripMenuItem_OpacityT7, Me.ToolStripMenuItem_OpacityT5, Me.ToolStripSeparator5, Me.ToolStripMenuItem_Autostart, Me.ToolStripMenuItem_Shell, Me.ToolStripSeparator3, Me.ToolStripMenuItem_CkUpd, Me.ToolStripSeparator4, Me.ToolStripMenuItem_Donate, Me.ToolStripMenuItem_Help, Me.ToolStripMenuItem_About, Me.ToolStripMenuItem_Exit})
         Me.ContextMenuStrip_Wiper.Name = "ContextMenuStrip_Wiper"
         Me.ContextMenuStrip_Wiper.Size = New System.Drawing.Size(367, 364)
         '
-        'ToolStripMenuItem1
+        'ToolStripMenuItem_WipeMethod
         '
-        Me.ToolStripMenuItem1.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem_WNone, Me.ToolStripMenuItem_WQuick, Me.ToolStripMenuItem_WNormal, Me.ToolStripMenuItem_WSecure, Me.ToolStripMenuItem_WManiacal})
-        Me.ToolStripMenuItem1.Name = "ToolStripMenuItem1"
-        Me.ToolStripMenuItem1.Size = New System.Drawing.Size(366, 22)
-        Me.ToolStripMenuItem1.Text = "Wipe method"
+        Me.ToolStripMenuItem_WipeMethod.DropDownItems.AddRange(New System.Windows.Forms.ToolStripItem() {Me.ToolStripMenuItem_WNone, Me.ToolStripMenuItem_WQuick, Me.ToolStripMenuItem_WNormal, Me.ToolStripMenuItem_WSecure, Me.ToolStripMenuItem_WManiacal})
+        Me.ToolStripMenuItem_WipeMethod.Name = "ToolStripMenuItem_WipeMethod"
+        Me.ToolStripMenuItem_WipeMethod.Size = New System.Drawing.Size(366, 22)
+        Me.ToolStripMenuItem_WipeMethod.Text = "Wipe method"
         '
         'ToolStripMenuItem_WNone
         '
@@ -392,7 +392,7 @@ Partial Class Form_Main
     Friend WithEvents PB_PayPal As System.Windows.Forms.PictureBox
     Friend WithEvents ToolTip_Donate As System.Windows.Forms.ToolTip
     Friend WithEvents ToolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
-    Friend WithEvents ToolStripMenuItem1 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStripMenuItem_WipeMethod As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem_WQuick As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem_WNormal As System.Windows.Forms.ToolStripMenuItem
     Friend WithEvents ToolStripMenuItem_WSecure As System.Windows.Forms.ToolStripMenuItem

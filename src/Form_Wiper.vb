@@ -298,7 +298,7 @@ Public Class Form_Wiper
         End If
     End Sub
 
-    Private Sub ToolStripMenuItem1_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_WQuick.Click
+    Private Sub ToolStripMenuItem_WQuick_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles ToolStripMenuItem_WQuick.Click
         DAT_WipePasses = "1"
         Config_Save("wipePasses", DAT_WipePasses, "", False)
         RemoveMenuCheck()
