@@ -12,7 +12,7 @@ Public Class Form_Alert
 
         ' Holds "s" when more than one entry is queued or the single entry is a folder, and stays
         ' empty otherwise.
-        Dim S_PRG_PLURAL As String = ""
+        Dim my_Plural As String = ""
 
         ' The form still loads and runs its Load handler, but it is placed beyond the top-left
         ' corner of the screen so it is not seen. Auto-confirm applies only when DAT_Command is
@@ -42,7 +42,7 @@ Public Class Form_Alert
             '
             ' 设置文本-复数
             '
-            S_PRG_PLURAL = "s"
+            my_Plural = "s"
             '
             ' 如果只有一个文件/路径时,确认目标是文件还是文件夹
             '
@@ -54,7 +54,7 @@ Public Class Form_Alert
                     '
                     ' 设置文本-复数
                     '
-                    S_PRG_PLURAL = "s"
+                    my_Plural = "s"
                 End If
             Catch ex As Exception
             End Try
@@ -62,7 +62,7 @@ Public Class Form_Alert
         '
         ' 设置警报窗体文本
         '
-        Me.Label_Text.Text = "警告! 即将擦除文件！" & S_PRG_PLURAL & "是否继续?"
+        Me.Label_Text.Text = "警告! 即将擦除文件！" & my_Plural & "是否继续?"
         '
         ' 设置焦点到 "取消" 按钮
         '

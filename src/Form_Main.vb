@@ -44,7 +44,7 @@ Public Class Form_Main
         Try
             Dim args As System.Collections.ObjectModel.ReadOnlyCollection(Of String) = My.Application.CommandLineArgs
 
-            Dim passArr As Boolean
+            Dim my_CheckUpdate As Boolean
             Dim my_passes As String
             Dim my_IniDataLastCheck As String
             Dim my_IniDataThisCheck As String
@@ -264,7 +264,7 @@ Public Class Form_Main
             End If
 
             ' ------------------------------------ Checks
-            passArr = True
+            my_CheckUpdate = True
 
             If DAT_Command Then
 
@@ -274,7 +274,7 @@ Public Class Form_Main
                 my_IniDataThisCheck = Now.ToString("yyyyMMdd")
 
                 If my_IniDataLastCheck = my_IniDataThisCheck Then
-                    passArr = False
+                    my_CheckUpdate = False
                 Else
                     Config_Save("checkUpdateLast", my_IniDataThisCheck, "", False, False)
                 End If
@@ -283,7 +283,7 @@ Public Class Form_Main
                 my_Pause(2)
             End If
 
-            If passArr Then
+            If my_CheckUpdate Then
 
                 If DAT_Command Then
                     WEB_CheckUpdate(True, Nothing)

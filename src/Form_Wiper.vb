@@ -460,8 +460,6 @@ Public Class Form_Wiper
         Dim XX As Integer = Me.Location.X
         Dim YY As Integer = Me.Location.Y
 
-        Dim maxX As Integer = 0
-        Dim maxY As Integer = 0
         ' Subtracting 25 centres the 50x50 trashcan under the cursor. Example: cursor at (10, 10)
         ' gives (-15, -15), clamped to (0, 0).
         XX = System.Windows.Forms.Cursor.Position.X - 25
